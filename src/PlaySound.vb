@@ -1,0 +1,21 @@
+Imports System.Runtime.InteropServices
+Imports System.IO
+
+Public Class PlaySound
+    <DllImport("coredll.dll")> _
+    Private Shared Function PlaySoundW(ByVal szSound() As Byte, ByVal hMod As IntPtr, ByVal playSoundFlags As Integer) As Integer
+    End Function
+
+    Public Shared Sub Sound_Play(ByVal Nummer As Object)
+        Dim m_Assembly As System.Reflection.Assembly = Reflection.Assembly.GetExecutingAssembly()
+        Dim s As Stream
+        If Nummer = 1 Then s = m_Assembly.GetManifestResourceStream("Slipu.Gewonnen.wav")
+        Dim byt(CInt(s.Length)) As Byte
+        s.Read(byt, 0, CInt(s.Length))
+        If Nummer = 1 And Spielfläche.Sound Then
+            ' Flags 5 combine asynchronous and in-memory playback, so the buffer must hold the
+            ' whole WAV file.
+            PlaySoundW(byt, IntPtr.Zero, 5)
+        End If
+    End Sub
+End Class

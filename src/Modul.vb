@@ -26,7 +26,7 @@ Module Modul
             'Sub Öffnen liest das File in den Streamreader ein
             'ebenso wird das File angelegt wenn es nicht vorhanden ist.
 
-            FILE_NAME = AppPath() + "\" & FILE_NAME & ".dat"
+            FILE_NAME = AppPath() + Path.DirectorySeparatorChar & FILE_NAME & ".dat"
             Try
                 StRe = File.OpenText(FILE_NAME)
             Catch
@@ -72,7 +72,7 @@ Module Modul
             'in dieser Sub wird das File geöffnet das später geschrieben werden soll.
             'Ist die Datei bereits vorhanden, wird sie überschrieben!
 
-            Filename = AppPath() + "\" + Filename + ".dat"
+            Filename = AppPath() + Path.DirectorySeparatorChar + Filename + ".dat"
             ' Uses the shared StWr, so it must be closed with Schliessen before the next file is
             ' opened for writing.
             StWr = File.CreateText(Filename)
@@ -81,8 +81,8 @@ Module Modul
 
         Shared Function AppPath() As String
             Dim Pfad As String
-            ' The folder comes without a trailing separator, so callers add "\" themselves, e.g.
-            ' "C:\Spiel" + "\Settings.dat".
+            ' The folder comes without a trailing separator, so callers add Path.DirectorySeparatorChar
+            ' themselves, e.g. "/Spiel" + "/Settings.dat".
             Pfad = System.IO.Path. _
         GetDirectoryName(System.Reflection.Assembly. _
         GetExecutingAssembly().Location)

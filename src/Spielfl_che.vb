@@ -148,7 +148,7 @@ kreis:
         ' the hidden one.
         Schwarz = Zufall.Next(1, CByte(X * Y))
         ' The picture must be a .jpg named after the setting, in the program's folder.
-        Grundbild = New Bitmap(Modul.Datei_IO.AppPath() & "\" & Spielbild & ".jpg")
+        Grundbild = New Bitmap(Modul.Datei_IO.AppPath() & IO.Path.DirectorySeparatorChar & Spielbild & ".jpg")
 
         For i = 0 To Y - 1
             For j = 0 To X - 1

@@ -59,9 +59,9 @@ Public Class Optionen
         Dim Datei As String
         Dim Bild As Bitmap
         Pfad = OpenFileDialog1.FileName
-        ' Keeps the leading backslash, e.g. "C:\Bilder\Zug.jpg" gives "\Zug.jpg", so AppPath +
+        ' Keeps the leading separator, e.g. "/Bilder/Zug.jpg" gives "/Zug.jpg", so AppPath +
         ' Datei is a full path.
-        Datei = Pfad.Substring(Pfad.LastIndexOf("\"))
+        Datei = Pfad.Substring(Pfad.LastIndexOf(Path.DirectorySeparatorChar))
 
         PictureBox1.Image = New Bitmap(Pfad)
         Cursor.Current = Cursors.WaitCursor

@@ -83,9 +83,10 @@ Module Hilfen
         Return Nachbar
     End Function
 
-    ''' <summary>Closes what a test left open: the board, the splash screen.</summary>
+    ''' <summary>Closes what a test left open: the board, the splash screen, a failed test's dialog.</summary>
     Sub Aufräumen()
         For Each Fenster In Application.OpenForms.Cast(Of Form)().ToList()
+            If TypeOf Fenster Is Optionen Then Antworten(False)
             Fenster.Close()
         Next
     End Sub

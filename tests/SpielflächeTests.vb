@@ -82,7 +82,7 @@ Public Class SpielflächeTests
     End Sub
 
     <Fact>
-    Public Sub Der_letzte_Zug_zeigt_das_ganze_Bild_und_spielt_den_Gewinnton()
+    Public Sub Der_letzte_Zug_verbirgt_die_Kacheln_und_spielt_den_Gewinnton()
         Dim Ton = Path.GetTempFileName()
         File.Delete(Ton)
         Environment.SetEnvironmentVariable("COREDLL_SOUND_FILE", Ton)

@@ -3,6 +3,7 @@ Partial Public Class Optionen
 
     'Das Formular überschreibt den Löschvorgang der Basisklasse, um Komponenten zu bereinigen.
     Protected Overloads Overrides Sub Dispose(ByVal disposing As Boolean)
+        If disposing Then gg.Dispose()
         MyBase.Dispose(disposing)
     End Sub
 

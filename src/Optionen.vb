@@ -68,6 +68,7 @@ Public Class Optionen
 
         Dim MeinStream As Stream = File.OpenRead(Pfad)
         Bild = New Bitmap(MeinStream)
+        Bild.Dispose()
         MeinStream.Close()
         Try
             File.Copy(Pfad, Datei_IO.AppPath + Datei)

@@ -103,9 +103,12 @@ Partial Public Class Spielfläche
         If Not alleKarten.Count = 0 Then
             For Each Karte In alleKarten
                 Me.Controls.Remove(Karte)
+                Karte.Image.Dispose()
+                Karte.Dispose()
                 Karte = Nothing
             Next
             alleKarten.Clear()
+            Grundbild.Dispose()
         End If
         If neu = True Then
             ' Reads must follow the file's order: level, picture name, sound flag.
@@ -157,7 +160,8 @@ kreis:
                 Dim Feldbild As New Bitmap(_SizeX, _SizeY)
                 Dim spFeldbild As Graphics = Graphics.FromImage(Feldbild)
                 spFeldbild.DrawImage(Grundbild, 0, 0, rect, GraphicsUnit.Pixel)
-                spFeldbild.DrawRectangle(New Pen(Color.Black), 0, 0, Feldbild.Width - 1, Feldbild.Height - 1)
+                spFeldbild.DrawRectangle(Pens.Black, 0, 0, Feldbild.Width - 1, Feldbild.Height - 1)
+                spFeldbild.Dispose()
                 Xsoll = j
                 Ysoll = i
                 ' Every tile starts in its solved place, and the scramble below only slides tiles
@@ -276,6 +280,7 @@ Next_:
         neu = False
         Dim Einstellung As New Optionen
         Einstellung.ShowDialog()
+        Einstellung.Dispose()
         ' Rebuild only if neu was set while the dialog was open; the settings are then reread.
         If neu = True Then
             neues_Spiel()

@@ -42,8 +42,8 @@ Public Class Optionen
         Datei_IO.Schreiben(CStr(Spielfläche.Sound))
         Datei_IO.Schliessen("Schreiben")
         Dim s
-        ' 36 is vbYesNo plus vbQuestion; only Yes sets neu.
-        s = MsgBox(Label4.Text.ToString, 36, "Frage:")
+        ' Only Yes sets neu.
+        s = MsgBox(Label4.Text.ToString, vbYesNo Or vbQuestion, "Frage:")
         If s = vbYes Then
             Spielfläche.neu = True
         Else
@@ -74,7 +74,7 @@ Public Class Optionen
             File.Copy(Pfad, Datei_IO.AppPath + Datei)
         Catch
             Dim msg
-            msg = MsgBox(Label5.Text.ToString, 48, "Hinweis:")
+            msg = MsgBox(Label5.Text.ToString, vbExclamation, "Hinweis:")
         End Try
 
         ComboBox2.Items.Add(Datei.Substring(1, Datei.Length - 4))

@@ -57,7 +57,6 @@ Public Class Optionen
         End If
         Dim Pfad As String
         Dim Datei As String
-        Dim Bild As Bitmap
         Pfad = OpenFileDialog1.FileName
         ' Keeps the leading separator, e.g. "/Bilder/Zug.jpg" gives "/Zug.jpg", so AppPath +
         ' Datei is a full path.
@@ -65,11 +64,6 @@ Public Class Optionen
 
         PictureBox1.Image = New Bitmap(Pfad)
         Cursor.Current = Cursors.WaitCursor
-
-        Dim MeinStream As Stream = File.OpenRead(Pfad)
-        Bild = New Bitmap(MeinStream)
-        Bild.Dispose()
-        MeinStream.Close()
         Try
             File.Copy(Pfad, Datei_IO.AppPath + Datei)
         Catch

@@ -304,7 +304,6 @@ Next_:
         Me.Refresh()
         ' Lets the board's own repaint finish first, so that it does not paint over the picture.
         Application.DoEvents()
-        Dim Bild As New Bitmap(Grundbild)
         G.DrawImage(Grundbild, Groesse, Groesse)
         PlaySound.Sound_Play(1)
     End Sub

@@ -43,10 +43,8 @@ Module Modul
 
         End Sub
         Public Shared Function Lesen()
-            Dim TextLine As String = ""
-            TextLine = StRe.ReadLine
             ' ReadLine gives Nothing once the file has no more lines.
-            Return TextLine
+            Return StRe.ReadLine
         End Function
 
         Public Shared Function Schliessen(ByVal Welche As String)
@@ -80,14 +78,11 @@ Module Modul
         End Function
 
         Shared Function AppPath() As String
-            Dim Pfad As String
             ' The folder comes without a trailing separator, so callers add Path.DirectorySeparatorChar
             ' themselves, e.g. "/Spiel" + "/Settings.dat".
-            Pfad = System.IO.Path. _
+            Return System.IO.Path. _
         GetDirectoryName(System.Reflection.Assembly. _
         GetExecutingAssembly().Location)
-
-            Return Pfad
         End Function
     End Class
 

@@ -35,16 +35,14 @@ Public Class Optionen
         ' Sound is not read here because CheckBox1_CheckStateChanged already keeps
         ' Spielfläche.Sound current.
         Spielfläche.Level = CShort(ComboBox1.SelectedIndex())
-        Spielfläche.Spielbild = CStr(ComboBox2.Text)
+        Spielfläche.Spielbild = ComboBox2.Text
         Datei_IO.Schreiben_öffnen("Settings")
         Datei_IO.Schreiben(CStr(Spielfläche.Level))
         Datei_IO.Schreiben(Spielfläche.Spielbild)
         Datei_IO.Schreiben(CStr(Spielfläche.Sound))
         Datei_IO.Schliessen("Schreiben")
-        Dim s
         ' Only Yes sets neu.
-        s = MsgBox(Label4.Text.ToString, vbYesNo Or vbQuestion, "Frage:")
-        If s = vbYes Then
+        If MsgBox(Label4.Text, vbYesNo Or vbQuestion, "Frage:") = vbYes Then
             Spielfläche.neu = True
         Else
             Spielfläche.neu = False
@@ -67,8 +65,7 @@ Public Class Optionen
         Try
             File.Copy(Pfad, Datei_IO.AppPath + Datei)
         Catch
-            Dim msg
-            msg = MsgBox(Label5.Text.ToString, vbExclamation, "Hinweis:")
+            MsgBox(Label5.Text, vbExclamation, "Hinweis:")
         End Try
 
         ComboBox2.Items.Add(Datei.Substring(1, Datei.Length - 4))

@@ -10,9 +10,8 @@ Public Class PlaySound
     Private Shared Gepinnt As GCHandle
 
     Public Shared Sub Sound_Play(ByVal Nummer As Object)
-        Dim m_Assembly As System.Reflection.Assembly = Reflection.Assembly.GetExecutingAssembly()
         Dim s As Stream
-        If Nummer = 1 Then s = m_Assembly.GetManifestResourceStream("Slipu.Gewonnen.wav")
+        If Nummer = 1 Then s = Reflection.Assembly.GetExecutingAssembly().GetManifestResourceStream("Slipu.Gewonnen.wav")
         Dim byt(CInt(s.Length)) As Byte
         s.Read(byt, 0, CInt(s.Length))
         s.Close()

@@ -143,20 +143,20 @@ Partial Public Class Spielfläche
         For i = 1 To X * Y
 kreis:
             Zahl = Zufall.Next(0, (X * Y) + 1)
-            If Array.IndexOf(Zahlen, Zahl, 1, CByte(X * Y)) <> -1 Then GoTo kreis
+            If Array.IndexOf(Zahlen, Zahl, 1, X * Y) <> -1 Then GoTo kreis
             Zahlen(i) = Zahl
         Next
 
         ' One-based index in row order. Random.Next excludes its upper bound, so tile X*Y is never
         ' the hidden one.
-        Schwarz = Zufall.Next(1, CByte(X * Y))
+        Schwarz = Zufall.Next(1, X * Y)
         ' The picture must be a .jpg named after the setting, in the program's folder.
         Grundbild = New Bitmap(Modul.Datei_IO.AppPath() & IO.Path.DirectorySeparatorChar & Spielbild & ".jpg")
 
         For i = 0 To Y - 1
             For j = 0 To X - 1
                 Dim Karte As New Modul.Karten
-                Dim rect As New Rectangle(j * CShort(_SizeX), i * CShort(_SizeY), _SizeX, _SizeY)
+                Dim rect As New Rectangle(j * _SizeX, i * _SizeY, _SizeX, _SizeY)
                 Dim Feldbild As New Bitmap(_SizeX, _SizeY)
                 Dim spFeldbild As Graphics = Graphics.FromImage(Feldbild)
                 spFeldbild.DrawImage(Grundbild, 0, 0, rect, GraphicsUnit.Pixel)

@@ -19,7 +19,7 @@ Partial Public Class Spielfläche
     ''' <summary>
     ''' Pixel offset from the form's top and left edge, added to every tile position.
     ''' </summary>
-    Const Groesse As Byte = 2
+    Const Rand As Byte = 2
 
     Public Shared Level As Short
     Public Shared wieviele_Bilder As Short
@@ -82,10 +82,10 @@ Partial Public Class Spielfläche
 
                     ' With 4 columns, _SizeX = Int(236 / 4) = 59, so column 2 sits at 59 * 2 + 2 =
                     ' 120 pixels.
-                    erste.Top = _SizeY * erste.NummerYhaben + Groesse
-                    erste.Left = _SizeX * erste.NummerXhaben + Groesse
-                    Karte.Top = _SizeY * Karte.NummerYhaben + Groesse
-                    Karte.Left = _SizeX * Karte.NummerXhaben + Groesse
+                    erste.Top = _SizeY * erste.NummerYhaben + Rand
+                    erste.Left = _SizeX * erste.NummerXhaben + Rand
+                    Karte.Top = _SizeY * Karte.NummerYhaben + Rand
+                    Karte.Left = _SizeX * Karte.NummerXhaben + Rand
                     Kontrolle()
                 End If
             End If
@@ -170,8 +170,8 @@ kreis:
                 Yhaben = Ysoll
                 With Karte
                     .Image = Feldbild
-                    .Top = _SizeY * Yhaben + Groesse
-                    .Left = _SizeX * Xhaben + Groesse
+                    .Top = _SizeY * Yhaben + Rand
+                    .Left = _SizeX * Xhaben + Rand
                     .Width = _SizeX
                     .Height = _SizeY
                     .SizeMode = PictureBoxSizeMode.StretchImage
@@ -239,10 +239,10 @@ tauschen:
                     erste.NummerXhaben = x_zwischen
                     erste.NummerYhaben = y_zwischen
 
-                    erste.Top = _SizeY * erste.NummerYhaben + Groesse
-                    erste.Left = _SizeX * erste.NummerXhaben + Groesse
-                    Mischelkarte.Top = _SizeY * Mischelkarte.NummerYhaben + Groesse
-                    Mischelkarte.Left = _SizeX * Mischelkarte.NummerXhaben + Groesse
+                    erste.Top = _SizeY * erste.NummerYhaben + Rand
+                    erste.Left = _SizeX * erste.NummerXhaben + Rand
+                    Mischelkarte.Top = _SizeY * Mischelkarte.NummerYhaben + Rand
+                    Mischelkarte.Left = _SizeX * Mischelkarte.NummerXhaben + Rand
                     GoTo Next_
                 End If
             Next
@@ -304,7 +304,7 @@ Next_:
         Me.Refresh()
         ' Lets the board's own repaint finish first, so that it does not paint over the picture.
         Application.DoEvents()
-        G.DrawImage(Grundbild, Groesse, Groesse)
+        G.DrawImage(Grundbild, Rand, Rand)
         PlaySound.Sound_Play(1)
     End Sub
 
